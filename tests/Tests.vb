@@ -34,6 +34,43 @@ Public Class Tests
         Assert(login.TxtPassword.PasswordChar = "¤"c, "hidden on release")
     End Sub
 
+    ' J3: the example account with the six digits hides the login, opens the main window and makes the folders.
+    Public Shared Sub LogInOpensMainWindow()
+        For Each folder In {"PDF_EbookLib", "JPG_EbookLib"}
+            If Directory.Exists(Path.Combine(Application.StartupPath, folder)) Then Directory.Delete(Path.Combine(Application.StartupPath, folder), True)
+        Next
+        IDtaikhoan = 0
+        Dim login = LogInAs("docgia", "Sach2020")
+        Assert(Not login.Visible AndAlso Forms.FrmMain.Visible, "main window instead of the login")
+        Assert(IDtaikhoan = 1 AndAlso JPG_PDF = "EbookLib" AndAlso TenPhanmem = "Thư viện số", "account " & IDtaikhoan & ", database " & JPG_PDF)
+        Assert(Directory.Exists(Path.Combine(Application.StartupPath, "PDF_EbookLib")) AndAlso Directory.Exists(Path.Combine(Application.StartupPath, "JPG_EbookLib")), "PDF_ and JPG_ folders")
+    End Sub
+
+    ' J3: an empty field, wrong digits, a wrong password or one in other letter case: each its own message, boxes cleared.
+    Public Shared Sub LogInRefusals()
+        For Each attempt In {({"docgia", "", Nothing}, "Tài khoản, mật mã không thể trống !"),
+                             ({"docgia", "Sach2020", "999999"}, "Vui lòng nhập đúng 6 ký số bên trái !"),
+                             ({"docgia", "Sach2021", Nothing}, "Đăng nhập thất bại. Vui lòng liên hệ người quản trị !..."),
+                             ({"docgia", "sach2020", Nothing}, "Đăng nhập thất bại. Vui lòng liên hệ người quản trị !..."),
+                             ({"DOCGIA", "Sach2020", Nothing}, "Đăng nhập thất bại. Vui lòng liên hệ người quản trị !...")}
+            Messages.Clear()
+            Dim login = LogInAs(attempt.Item1(0), attempt.Item1(1), attempt.Item1(2))
+            Assert(Messages.SequenceEqual({attempt.Item2}), attempt.Item1(1) & ": " & String.Join("|", Messages))
+            Assert(login.Visible AndAlso login.TxtUsername.Text & login.TxtPassword.Text & login.TxtThongSo.Text = "", "boxes cleared")
+        Next
+    End Sub
+
+    Private Shared Function LogInAs(account As String, password As String, Optional digits As String = Nothing) As FrmDangNhap
+        WritePar(Server & ";EbookLib;Thư viện số;1")
+        Dim login = Forms.FrmDangNhap
+        login.Show()
+        login.TxtUsername.Text = account
+        login.TxtPassword.Text = password
+        login.TxtThongSo.Text = If(digits, login.LabThongSo.Text)
+        login.BtOk.PerformClick()
+        Return login
+    End Function
+
     ' J13: ThongBao shows the trimmed text with a close button only; BaoCao answers OK True, Cancel False.
     Public Shared Sub MessageAndQuestion()
         Dim okShown As Boolean, closeText As String = ""
