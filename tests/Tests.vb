@@ -60,7 +60,112 @@ Public Class Tests
         Next
     End Sub
 
+    ' J5: the page box and the covers of page 1 by title; no visible book; a book with no cover row.
+    Public Shared Sub BookListPage()
+        LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        Assert(main.TxtTrang.Text = "1/3 - 13 tên", "page box: " & main.TxtTrang.Text)
+        Assert(PageCovers(AddressOf main.TrinhBay) = "4 6 9 10 11", "covers of page 1: " & PageCovers(AddressOf main.TrinhBay))
+        Messages.Clear()
+        Query("DELETE FROM AnhBia WHERE IDebook=@p0", 10)
+        Try
+            main.TrinhBay()
+        Finally
+            Query("INSERT INTO AnhBia (IDebook, AnhBia) SELECT @p0, AnhBia FROM AnhBia WHERE IDebook=@p1", 10, 1)
+        End Try
+        Assert(Messages.Count = 1, "a book with no cover gives a message: " & Messages.Count)
+        TimKiem = " WHERE AnHien=1 AND NhanDe LIKE N'%không có%' "
+        main.TrinhBay()
+        Assert(main.TxtTrang.Text = "0/0 - 0 tên", "no visible book: " & main.TxtTrang.Text)
+    End Sub
+
+    ' J6: the buttons, a typed page + Enter and the mouse wheel move within 1..last.
+    Public Shared Sub Paging()
+        LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        Assert(PageCovers(AddressOf main.BtNext.PerformClick) = "2 3 5 8 13", "covers of page 2")
+        Dim go = Sub(action As Action, page As String)
+                     action()
+                     Assert(main.TxtTrang.Text = page & " - 13 tên", page & " expected: " & main.TxtTrang.Text)
+                 End Sub
+        go(AddressOf main.BtEnd.PerformClick, "3/3")
+        go(AddressOf main.BtNext.PerformClick, "3/3")
+        go(AddressOf main.BtBack.PerformClick, "2/3")
+        go(AddressOf main.BtBegin.PerformClick, "1/3")
+        go(AddressOf main.BtBack.PerformClick, "1/3")
+        go(Sub() TypePage(main, "3"), "3/3")
+        go(Sub() TypePage(main, "9"), "3/3")
+        go(Sub() Raise(main, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120)), "2/3")
+        go(Sub() Raise(main, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120)), "3/3")
+    End Sub
+
+    ' J7: each sort field, ascending and descending, brings its own books to page 1.
+    Public Shared Sub Sorting()
+        LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        Dim expected = {"4 6 9 10 11", "1 3 7 12 13", "5 6 7 8 9", "2 4 11 12 13", "6 7 8 11 13", "1 2 5 10 12", "7 8 11 12 13", "2 3 4 5 9"}
+        For field = 0 To 3
+            For order = 0 To 1
+                main.ComSapxep.SelectedIndex = field
+                main.ComTangdan.SelectedIndex = order
+                Dim covers = PageCovers(AddressOf main.TrinhBay)
+                Assert(covers = expected(field * 2 + order), "sort " & field & "/" & order & ": " & covers)
+            Next
+        Next
+    End Sub
+
+    ' J8: Home after a filter, another sort and page: every visible book from page 1 by title.
+    Public Shared Sub HomeAfterFilter()
+        LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        main.ComSapxep.SelectedIndex = 3
+        main.ComTangdan.SelectedIndex = 1
+        TimKiem = " WHERE AnHien=1 AND NamXuatban LIKE N'201%' "
+        main.BtEnd.PerformClick()
+        Assert(main.TxtTrang.Text = "2/2 - 10 tên", "filtered: " & main.TxtTrang.Text)
+        main.BtHome.PerformClick()
+        Assert(main.TxtTrang.Text = "1/3 - 13 tên", "home: " & main.TxtTrang.Text)
+        Assert(main.ComSapxep.SelectedIndex = 0 AndAlso main.ComTangdan.SelectedIndex = 0 AndAlso PageCovers(AddressOf main.TrinhBay) = "4 6 9 10 11", "default sort")
+    End Sub
+
+    ' J14: THOÁT RA closes the main window and the hidden login, the program's main form, so the program ends.
+    Public Shared Sub QuitEndsProgram()
+        Dim login = LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        main.BtQuit.PerformClick()
+        Assert(main.IsDisposed AndAlso login.IsDisposed, "both closed")
+    End Sub
+
+    Private Shared Sub TypePage(main As FrmMain, page As String)
+        main.TxtTrang.Text = page
+        Raise(main.TxtTrang, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ' The ids of the covers that the action writes, in order.
+    Private Shared Function PageCovers(redraw As Action) As String
+        Dim folder = Path.Combine(Application.StartupPath, "JPG_EbookLib")
+        For Each cover In Directory.GetFiles(folder)
+            File.Delete(cover)
+        Next
+        redraw()
+        Return String.Join(" ", Directory.GetFiles(folder).Select(Function(cover) CInt(Path.GetFileNameWithoutExtension(cover))).OrderBy(Function(id) id))
+    End Function
+
+    ' Runs SQL of the test's own through the program's connection, its values as @p0, @p1, ...
+    Private Shared Function Query(sql As String, ParamArray values As Object()) As DataTable
+        Dim adapter As New SqlClient.SqlDataAdapter(sql, Connection)
+        For i = 0 To values.Length - 1
+            adapter.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Dim table As New DataTable
+        adapter.Fill(table)
+        Return table
+    End Function
+
+    ' Logs in through the login form as the program starts it: all visible books, page 1.
     Private Shared Function LogInAs(account As String, password As String, Optional digits As String = Nothing) As FrmDangNhap
+        TimKiem = " WHERE AnHien=1 "
+        TrangHientai = 1
         WritePar(Server & ";EbookLib;Thư viện số;1")
         Dim login = Forms.FrmDangNhap
         login.Show()
