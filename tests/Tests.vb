@@ -136,6 +136,60 @@ Public Class Tests
         Assert(main.IsDisposed AndAlso login.IsDisposed, "both closed")
     End Sub
 
+    ' J10: the dialog opens with its suggestion and source lists; Enter lists the titles with the typed start;
+    ' Cancel leaves the list as it was.
+    Public Shared Sub SearchLists()
+        LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        main.BtNext.PerformClick()
+        Dim counts = "", started = ""
+        Search(main, Sub(search)
+                   counts = String.Join(" ", {search.ComNhande, search.ComTacgia, search.ComNhaXuatban, search.ComNamXuatban, search.ComTuKhoa, search.ComTenTV}.Select(Function(box) box.Items.Count))
+                   search.ComNhande.Text = "t"
+                   Raise(search.ComNhande, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   started = String.Join("|", search.ComNhande.Items.Cast(Of Object).Select(Function(item) search.ComNhande.GetItemText(item)))
+                   search.BtCancel.PerformClick()
+               End Sub)
+        Assert(counts = "13 12 5 13 13 2", "list sizes: " & counts)
+        Assert(started = "Tắt đèn|Thơ thơ|Truyện Kiều", "titles starting with t: " & started)
+        Assert(main.TxtTrang.Text = "2/3 - 13 tên", "Cancel keeps the list: " & main.TxtTrang.Text)
+    End Sub
+
+    ' J10: OK filters from page 1: a title part with accents, an author without them, a source, nothing.
+    Public Shared Sub SearchFilters()
+        LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        Dim sources = ""
+        Query("INSERT INTO TaiKhoan (Ten, TaiKhoan, MatMa) VALUES (@p0, @p1, @p1)", "Nhà sách Tư nhân: Sách tặng", "tang")
+        Query("INSERT INTO EBOOK (NhanDe, TacGia, NhaXuatban, NamXuatban, TuKhoa, TomTat, AnHien, IDtaikhoan) SELECT @p0, @p0, @p0, @p1, @p0, @p0, 1, IDtaikhoan FROM TaiKhoan WHERE TaiKhoan=@p2", "Sách tặng", "2022", "tang")
+        Try
+            Query("INSERT INTO AnhBia (IDebook, AnhBia) SELECT MAX(IDebook), 0x00 FROM EBOOK")
+            For Each attempt In {("phiêu lưu", "", True, 0, "1/1 - 1 tên"), ("", "ngo tat", False, 0, "1/1 - 1 tên"),
+                                 ("", "", True, 1, "1/1 - 1 tên"), ("", "", True, 2, "1/3 - 13 tên"), ("", "", True, 0, "1/3 - 14 tên")}
+                main.BtNext.PerformClick()
+                Search(main, Sub(search)
+                           search.ComNhande.Text = attempt.Item1
+                           search.ComTacgia.Text = attempt.Item2
+                           search.CheckViet.Checked = attempt.Item3
+                           search.ComTenTV.SelectedIndex = attempt.Item4
+                           sources = String.Join("|", search.ComTenTV.Items.Cast(Of String).Select(Function(item) item.Trim()))
+                           search.BtOk.PerformClick()
+                       End Sub)
+                Assert(main.TxtTrang.Text = attempt.Item5, attempt.ToString() & ": " & main.TxtTrang.Text)
+            Next
+        Finally
+            Query("DELETE FROM AnhBia WHERE IDebook IN (SELECT IDebook FROM EBOOK WHERE NhanDe=@p0)", "Sách tặng")
+            Query("DELETE FROM EBOOK WHERE NhanDe=@p0", "Sách tặng")
+            Query("DELETE FROM TaiKhoan WHERE TaiKhoan=@p0", "tang")
+        End Try
+        Assert(sources Like "Tất cả các nguồn *>0|Nhà sách Tư nhân *=2|Thư viện Tỉnh *=1", "sources: " & sources)
+    End Sub
+
+    Private Shared Sub Search(main As FrmMain, fill As Action(Of FrmSearch))
+        Answer(Of FrmSearch)(fill)
+        main.BtSearch.PerformClick()
+    End Sub
+
     Private Shared Sub TypePage(main As FrmMain, page As String)
         main.TxtTrang.Text = page
         Raise(main.TxtTrang, "OnKeyDown", New KeyEventArgs(Keys.Enter))
