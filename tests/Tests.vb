@@ -185,6 +185,51 @@ Public Class Tests
         Assert(sources Like "Tất cả các nguồn *>0|Nhà sách Tư nhân *=2|Thư viện Tỉnh *=1", "sources: " & sources)
     End Sub
 
+    ' J11: the details of a book show its cover and no message.
+    Public Shared Sub BookDetails()
+        LogInAs("docgia", "Sach2020")
+        Messages.Clear()
+        IDebook = "4"
+        Dim cover = Forms.FrmView.PicBiaSach
+        Forms.FrmView.Show()
+        Assert(cover.Image IsNot Nothing AndAlso cover.Image.Width = 30 AndAlso Messages.Count = 0, "cover shown: " & String.Join("|", Messages))
+    End Sub
+
+    ' J12: a cover click writes the PDF once (again when DaSua is set, which it clears), logs the reading and
+    ' opens the file in the reader; a book with no PDF gives a message.
+    Public Shared Sub ReadBook()
+        LogInAs("docgia", "Sach2020")
+        Dim pdf = Path.Combine(Application.StartupPath, "PDF_EbookLib", "4.pdf")
+        Dim stored = CType(Query("SELECT NoiDung FROM NoiDung WHERE IDebook=@p0", 4).Rows(0)(0), Byte())
+        Dim readings = Function() Query("SELECT Ngay FROM NhatkyXem WHERE IDebook=@p0 AND IDtaikhoan=@p1 AND Ngay=@p2", 4, 1, Date.Today).Rows.Count
+        Dim log = Environment.GetEnvironmentVariable("FOXIT_LOG")
+        If File.Exists(pdf) Then File.Delete(pdf)
+        If File.Exists(log) Then File.Delete(log)
+        IDebook = "4"
+        Dim view = Forms.FrmView
+        view.Show()
+        Dim before = readings()
+        Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
+        Assert(File.ReadAllBytes(pdf).SequenceEqual(stored) AndAlso readings() = before + 1, "PDF written and the reading logged")
+        Assert(Pump(Function() File.Exists(log) AndAlso File.ReadAllText(log).Contains("PDF_EbookLib/4.pdf: Pages: 1")), "reader opened it")
+        File.WriteAllText(pdf, "cached")
+        Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
+        Assert(File.ReadAllText(pdf) = "cached" AndAlso readings() = before + 2, "cached file kept, reading logged")
+        Query("UPDATE NoiDung SET DaSua=1 WHERE IDebook=@p0", 4)
+        Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
+        Assert(File.ReadAllBytes(pdf).SequenceEqual(stored) AndAlso IsDBNull(Query("SELECT DaSua FROM NoiDung WHERE IDebook=@p0", 4).Rows(0)(0)), "changed PDF rewritten, DaSua cleared")
+        Messages.Clear()
+        Query("DELETE FROM NoiDung WHERE IDebook=@p0", 7)
+        Try
+            IDebook = "7"
+            If File.Exists(Path.Combine(Application.StartupPath, "PDF_EbookLib", "7.pdf")) Then File.Delete(Path.Combine(Application.StartupPath, "PDF_EbookLib", "7.pdf"))
+            Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
+        Finally
+            Query("INSERT INTO NoiDung (IDebook, NoiDung) SELECT @p0, NoiDung FROM NoiDung WHERE IDebook=@p1", 7, 1)
+        End Try
+        Assert(Messages.Count = 1, "no PDF gives a message: " & Messages.Count)
+    End Sub
+
     Private Shared Sub Search(main As FrmMain, fill As Action(Of FrmSearch))
         Answer(Of FrmSearch)(fill)
         main.BtSearch.PerformClick()
