@@ -60,6 +60,18 @@ Public Class Tests
         Next
     End Sub
 
+    ' J4: logging in makes EbookLib.lnk on the desktop naming the program; an existing one is left alone.
+    Public Shared Sub DesktopShortcut()
+        Dim link = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "Desktop", "EbookLib.lnk")
+        If File.Exists(link) Then File.Delete(link)
+        LogInAs("docgia", "Sach2020")
+        Dim text = If(File.Exists(link), File.ReadAllText(link), "no shortcut")
+        Assert(text.Contains(Application.ExecutablePath) AndAlso text.Contains(Application.StartupPath) AndAlso text.Contains("EbookLib ©QVD.30042021"), text)
+        File.WriteAllText(link, "kept")
+        LogInAs("docgia", "")
+        Assert(File.ReadAllText(link) = "kept", "existing shortcut replaced")
+    End Sub
+
     ' J5: the page box and the covers of page 1 by title; no visible book; a book with no cover row.
     Public Shared Sub BookListPage()
         LogInAs("docgia", "Sach2020")
