@@ -1,6 +1,6 @@
 ' Part of the SQL Server stand-in: one client connection speaking TDS 7.x in clear text (PRELOGIN answers
 ' "encryption not supported"), LOGIN7 (any login; its database picks the SQLite file), SQL batches and RPC
-' sp_executesql, with results in int, bit, float, datetime, nvarchar(max) and varbinary(max) columns.
+' sp_executesql, with results in int, bit, datetime, nvarchar(max) and varbinary(max) columns.
 Public Class TdsSession
     Private ReadOnly Stream As NetworkStream
     Private Connection As SqliteConnection
@@ -111,11 +111,12 @@ Public Class TdsSession
         Execute(CStr(values(0).Value), values.Skip(2))
     End Sub
 
-    ' Reads one parameter's TYPE_INFO and value; text and binary of any length, PLP for (max).
+    ' Reads one parameter's TYPE_INFO and value: nvarchar and varbinary of any length (PLP for (max)), int,
+    ' bit, datetime.
     Private Shared Function ReadValue(message As Byte(), ByRef position As Integer) As Object
         Dim type = message(position)
         position += 1
-        If type = &HE7 OrElse type = &HA7 OrElse type = &HA5 Then
+        If type = &HE7 OrElse type = &HA5 Then
             Dim maxLength = BitConverter.ToUInt16(message, position)
             position += If(type = &HA5, 2, 7)
             Dim data As New MemoryStream
@@ -136,16 +137,15 @@ Public Class TdsSession
                 position += length
             End If
             If type = &HA5 Then Return data.ToArray()
-            Return If(type = &HE7, Encoding.Unicode, Encoding.Latin1).GetString(data.ToArray())
+            Return Encoding.Unicode.GetString(data.ToArray())
         End If
         Dim size = message(position + 1)
         position += 2 + size
         If size = 0 Then Return DBNull.Value
         Dim at = position - size
         Select Case type
-            Case &H26 : Return If(size = 1, message(at), If(size = 2, BitConverter.ToInt16(message, at), If(size = 4, BitConverter.ToInt32(message, at), BitConverter.ToInt64(message, at))))
+            Case &H26 : Return If(size = 4, BitConverter.ToInt32(message, at), BitConverter.ToInt64(message, at))
             Case &H68 : Return message(at)
-            Case &H6D : Return If(size = 4, BitConverter.ToSingle(message, at), BitConverter.ToDouble(message, at))
             Case &H6F : Return Day0.AddDays(BitConverter.ToInt32(message, at)).AddMilliseconds(BitConverter.ToUInt32(message, at + 4) * 10 / 3).ToString("yyyy-MM-dd HH:mm:ss.fff")
         End Select
         Throw New NotSupportedException("parameter type 0x" & type.ToString("X2"))
@@ -185,19 +185,19 @@ Public Class TdsSession
         Writer.Write(token) : Writer.Write(status) : Writer.Write(command) : Writer.Write(count)
     End Sub
 
-    ' Column types come from the declared type: bit, int, float, datetime, varbinary(max), else nvarchar(max).
+    ' Column types come from the declared type: bit, int, datetime, varbinary(max), else nvarchar(max).
     Private Function WriteResult(reader As SqliteDataReader) As Long
         Dim types(reader.FieldCount - 1) As Byte
         Writer.Write(CByte(&H81)) : Writer.Write(CUShort(reader.FieldCount))
         For i = 0 To reader.FieldCount - 1
             Dim declared = reader.GetDataTypeName(i).ToUpperInvariant()
-            types(i) = If(declared.Contains("BIT"), &H68, If(declared.Contains("INT"), &H26, If(declared.Contains("REAL") OrElse declared.Contains("FLOA") OrElse declared.Contains("DOUB"), &H6D,
-                       If(declared.Contains("DATE"), &H6F, If(declared.Contains("BLOB") OrElse declared.Contains("BINARY"), &HA5, &HE7)))))
+            types(i) = If(declared.Contains("BIT"), &H68, If(declared.Contains("INT"), &H26, If(declared.Contains("DATE"), &H6F,
+                       If(declared.Contains("BLOB") OrElse declared.Contains("BINARY"), &HA5, &HE7))))
             Writer.Write(0) : Writer.Write(CUShort(1)) : Writer.Write(types(i))
             Select Case types(i)
                 Case &H68 : Writer.Write(CByte(1))
                 Case &H26 : Writer.Write(CByte(4))
-                Case &H6D, &H6F : Writer.Write(CByte(8))
+                Case &H6F : Writer.Write(CByte(8))
                 Case &HA5 : Writer.Write(UShort.MaxValue)
                 Case &HE7 : Writer.Write(UShort.MaxValue) : Writer.Write(Collation)
             End Select
@@ -221,7 +221,6 @@ Public Class TdsSession
                     Select Case types(i)
                         Case &H68 : Writer.Write(CByte(1)) : Writer.Write(CByte(If(Convert.ToInt64(value) <> 0, 1, 0)))
                         Case &H26 : Writer.Write(CByte(4)) : Writer.Write(Convert.ToInt32(value))
-                        Case &H6D : Writer.Write(CByte(8)) : Writer.Write(Convert.ToDouble(value))
                         Case &H6F
                             Dim time = Date.Parse(CStr(value), CultureInfo.InvariantCulture)
                             Writer.Write(CByte(8)) : Writer.Write(CInt((time.Date - Day0).TotalDays)) : Writer.Write(CUInt(time.TimeOfDay.TotalMilliseconds * 3 / 10))
