@@ -2,7 +2,7 @@
 Public Class Tests
     ' J1: every .par line is listed by its name, the default one chosen, six check digits shown.
     Public Shared Sub LoginScreenListsDatabases()
-        WritePar("127.0.0.1,14330;Khac;Kho khác;0" & vbCrLf & Server & ";EbookLib;Thư viện số;1")
+        WritePar(Server & ";Khac;Kho khác;0" & vbCrLf & Server & ";EbookLib;Thư viện số;1")
         Dim login = Forms.FrmDangNhap
         login.Show()
         Assert(login.ComCSDL.Items.Count = 2, "databases listed: " & login.ComCSDL.Items.Count)
