@@ -24,7 +24,7 @@ Public Class TdsSession
                     Case &H10 : Login(message)
                     Case &H1 : Execute(Encoding.Unicode.GetString(message, HeadersLength(message), message.Length - HeadersLength(message)), Nothing)
                     Case &H3 : Rpc(message)
-                    Case Else : Done(&HFD, &H20, 0, 0)
+                    Case Else : Done(&HFD, &H20, 0, 0) ' attention (a cancel), acknowledged
                 End Select
                 Send()
             Loop
