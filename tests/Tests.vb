@@ -77,7 +77,8 @@ Public Class Tests
         LogInAs("docgia", "Sach2020")
         Dim main = Forms.FrmMain
         Assert(main.TxtTrang.Text = "1/3 - 13 tên", "page box: " & main.TxtTrang.Text)
-        Assert(PageCovers(AddressOf main.TrinhBay) = "4 6 9 10 11", "covers of page 1: " & PageCovers(AddressOf main.TrinhBay))
+        Dim covers = PageCovers(AddressOf main.TrinhBay)
+        Assert(covers = "4 6 9 10 11", "covers of page 1: " & covers)
         Messages.Clear()
         Query("DELETE FROM AnhBia WHERE IDebook=@p0", 10)
         Try
@@ -215,8 +216,8 @@ Public Class Tests
         Dim stored = CType(Query("SELECT NoiDung FROM NoiDung WHERE IDebook=@p0", 4).Rows(0)(0), Byte())
         Dim readings = Function() Query("SELECT Ngay FROM NhatkyXem WHERE IDebook=@p0 AND IDtaikhoan=@p1 AND Ngay=@p2", 4, 1, Date.Today).Rows.Count
         Dim log = Environment.GetEnvironmentVariable("FOXIT_LOG")
-        If File.Exists(pdf) Then File.Delete(pdf)
-        If File.Exists(log) Then File.Delete(log)
+        File.Delete(pdf)
+        File.Delete(log)
         IDebook = "4"
         Dim view = Forms.FrmView
         view.Show()
@@ -234,7 +235,7 @@ Public Class Tests
         Query("DELETE FROM NoiDung WHERE IDebook=@p0", 7)
         Try
             IDebook = "7"
-            If File.Exists(Path.Combine(Application.StartupPath, "PDF_EbookLib", "7.pdf")) Then File.Delete(Path.Combine(Application.StartupPath, "PDF_EbookLib", "7.pdf"))
+            File.Delete(Path.Combine(Application.StartupPath, "PDF_EbookLib", "7.pdf"))
             Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
         Finally
             Query("INSERT INTO NoiDung (IDebook, NoiDung) SELECT @p0, NoiDung FROM NoiDung WHERE IDebook=@p1", 7, 1)
@@ -252,7 +253,7 @@ Public Class Tests
         Raise(main.TxtTrang, "OnKeyDown", New KeyEventArgs(Keys.Enter))
     End Sub
 
-    ' The ids of the covers that the action writes, in order.
+    ' The ids of the covers that the action writes, smallest first.
     Private Shared Function PageCovers(redraw As Action) As String
         Dim folder = Path.Combine(Application.StartupPath, "JPG_EbookLib")
         For Each cover In Directory.GetFiles(folder)
