@@ -69,6 +69,28 @@ Module Harness
         GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
     End Sub
 
+    ' Plays the browser engine for a form's own WB_DocumentCompleted: the clicked link is href, no link is Nothing.
+    Public Sub Follow(form As Form, href As String)
+        form.GetType().GetMethod("WB_DocumentCompleted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {New Link(href), New WebBrowserDocumentCompletedEventArgs(New Uri("about:blank"))})
+    End Sub
+
+    ' Answers sender.Document.ActiveElement.getAttribute("href") as the engine does for the active link.
+    Public Class Link
+        Private ReadOnly Href As String
+        Public Sub New(href As String)
+            Me.Href = href
+        End Sub
+        Public Function Document() As Link
+            Return Me
+        End Function
+        Public Function ActiveElement() As Link
+            Return Me
+        End Function
+        Public Function getAttribute(name As String) As String
+            Return Href
+        End Function
+    End Class
+
     Public Function Pump(condition As Func(Of Boolean), Optional milliseconds As Integer = 5000) As Boolean
         Dim until = Environment.TickCount + milliseconds
         Do Until condition() OrElse Environment.TickCount > until

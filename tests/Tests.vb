@@ -1,4 +1,4 @@
-' The tests of EbookLib2020's jobs (../shared/jobs.md), each through the program's own forms and module.
+' The tests of EbookLib2020's jobs, each through the program's own forms and module.
 Public Class Tests
     ' J1: every .par line is listed by its name, the default one chosen, six check digits shown.
     Public Shared Sub LoginScreenListsDatabases()
@@ -141,6 +141,18 @@ Public Class Tests
         Assert(main.ComSapxep.SelectedIndex = 0 AndAlso main.ComTangdan.SelectedIndex = 0 AndAlso PageCovers(AddressOf main.TrinhBay) = "4 6 9 10 11", "default sort")
     End Sub
 
+    ' J9: a keyword link lists, from page 1, the books whose keywords hold it; a completed page with no active
+    ' link leaves the list as it was.
+    Public Shared Sub KeywordLink()
+        LogInAs("docgia", "Sach2020")
+        Dim main = Forms.FrmMain
+        main.BtNext.PerformClick()
+        Dim covers = PageCovers(Sub() Follow(main, "about:blank#TUKTiểu thuyết"))
+        Assert(main.TxtTrang.Text = "1/1 - 3 tên" AndAlso covers = "2 3 10", "keyword: " & main.TxtTrang.Text & ", covers " & covers)
+        covers = PageCovers(Sub() Follow(main, Nothing))
+        Assert(main.TxtTrang.Text = "1/1 - 3 tên" AndAlso covers = "", "no link: " & main.TxtTrang.Text & ", covers " & covers)
+    End Sub
+
     ' J14: THOÁT RA closes the main window and the hidden login, the program's main form, so the program ends.
     Public Shared Sub QuitEndsProgram()
         Dim login = LogInAs("docgia", "Sach2020")
@@ -198,18 +210,21 @@ Public Class Tests
         Assert(sources Like "Tất cả các nguồn *>0|Nhà sách Tư nhân *=2|Thư viện Tỉnh *=1", "sources: " & sources)
     End Sub
 
-    ' J11: the details of a book show its cover and no message.
+    ' J11: a row's #XEM link opens the book's details, with its cover and no message.
     Public Shared Sub BookDetails()
         LogInAs("docgia", "Sach2020")
         Messages.Clear()
-        IDebook = "4"
-        Dim cover = Forms.FrmView.PicBiaSach
-        Forms.FrmView.Show()
-        Assert(cover.Image IsNot Nothing AndAlso cover.Image.Width = 30 AndAlso Messages.Count = 0, "cover shown: " & String.Join("|", Messages))
+        Dim width = 0
+        Answer(Of FrmView)(Sub(view) AddHandler view.Shown, Sub()
+                                                                 width = If(view.PicBiaSach.Image Is Nothing, -1, view.PicBiaSach.Image.Width)
+                                                                 view.Close()
+                                                             End Sub)
+        Follow(Forms.FrmMain, "about:blank#XEM4")
+        Assert(IDebook = "4" AndAlso width = 30 AndAlso Messages.Count = 0, "cover shown: " & width & " " & String.Join("|", Messages))
     End Sub
 
-    ' J12: a cover click writes the PDF once (again when DaSua is set, which it clears), logs the reading and
-    ' opens the file in the reader; a book with no PDF gives a message.
+    ' J12: the "Xem nội dung" link or a cover click writes the PDF once (again when DaSua is set, which it clears),
+    ' logs the reading and opens the file in the reader; a book with no PDF gives a message.
     Public Shared Sub ReadBook()
         LogInAs("docgia", "Sach2020")
         Dim pdf = Path.Combine(Application.StartupPath, "PDF_EbookLib", "4.pdf")
@@ -222,7 +237,7 @@ Public Class Tests
         Dim view = Forms.FrmView
         view.Show()
         Dim before = readings()
-        Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
+        Follow(view, "about:blank#XEM")
         Assert(File.ReadAllBytes(pdf).SequenceEqual(stored) AndAlso readings() = before + 1, "PDF written and the reading logged")
         Assert(Pump(Function() File.Exists(log) AndAlso File.ReadAllText(log).Contains("PDF_EbookLib/4.pdf: Pages: 1")), "reader opened it")
         File.WriteAllText(pdf, "cached")
