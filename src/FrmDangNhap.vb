@@ -5,7 +5,7 @@ Public Class FrmDangNhap
         Try
             Dim ddb As String = Application.ExecutablePath
             ddb = ddb.Substring(0, ddb.Length - 3) & "par"
-            Dim An() As String = Split(My.Computer.FileSystem.ReadAllText(ddb), vbCrLf)
+            Dim An() As String = My.Computer.FileSystem.ReadAllText(ddb).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
             For i As Integer = 0 To An.Length - 1
                 Dim aa() As String = Split(An(i), ";")
                 ComCSDL.Items.Add(aa(2).Trim & Space(100) & aa(0).Trim & Space(100) & aa(1).Trim)

@@ -123,7 +123,7 @@ Public Class FrmMain
         Select Case XEM
             Case "XEM" : FrmView.ShowDialog() : FrmView.Dispose()
             Case "TUK"
-                TimKiem = " WHERE TuKhoa LIKE N'%" & Replace(IDebook, "'", "''") & "%' "
+                TimKiem = " WHERE AnHien=1 AND TuKhoa LIKE N'%" & Replace(IDebook, "'", "''") & "%' "
                 TrangHientai = 1
                 TrinhBay()
         End Select

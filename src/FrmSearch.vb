@@ -119,11 +119,11 @@ Public Class FrmSearch
         Dim ten As String
         Dim tam() As String
         Dim collumLate As String
-        Dim NhanDe As String = StrTrimSearch(ComNhande.Text)
-        Dim TacGia As String = StrTrimSearch(ComTacgia.Text)
-        Dim NhaXuatban As String = StrTrimSearch(ComNhaXuatban.Text)
-        Dim NamXuatban As String = StrTrimSearch(ComNamXuatban.Text)
-        Dim TuKhoa As String = StrTrimSearch(ComTuKhoa.Text)
+        Dim NhanDe As String = StrTrim(ComNhande.Text)
+        Dim TacGia As String = StrTrim(ComTacgia.Text)
+        Dim NhaXuatban As String = StrTrim(ComNhaXuatban.Text)
+        Dim NamXuatban As String = StrTrim(ComNamXuatban.Text)
+        Dim TuKhoa As String = StrTrim(ComTuKhoa.Text)
         Dim folder() As String
         collumLate = ""
         If CheckViet.Checked = False Then

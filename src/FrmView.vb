@@ -78,14 +78,14 @@ Public Class FrmView
                 DAdapterRoot.SelectCommand.Parameters.AddWithValue("@IDebook", IDebook)
                 DTableRoot = New DataTable()
                 DAdapterRoot.Fill(DTableRoot)
-                ' A non-null DaSua marks the stored PDF as changed. It is cleared first, then the
-                ' cached file is rewritten.
+                ' A non-null DaSua marks the stored PDF as changed. The cached file is rewritten first,
+                ' and DaSua is cleared only once that has worked.
                 If IsDBNull(DTableRoot.Rows(0).Item(0)) = False Then
+                    WritePDF(NamePDF)
                     If Connection.State = ConnectionState.Closed Then Connection.Open()
                     Dim commandRoot As New SqlClient.SqlCommand(("UPDATE NoiDung SET DaSua=Null WHERE IDebook=@IDebook"), Connection)
                     commandRoot.Parameters.AddWithValue("@IDebook", IDebook)
                     commandRoot.ExecuteNonQuery()
-                    WritePDF(NamePDF)
                 End If
             End If
             'Ghi vao nhat ky xem
@@ -94,15 +94,14 @@ Public Class FrmView
             Cmd.Parameters.AddWithValue("@IDtaikhoan", IDtaikhoan)
             Cmd.Parameters.AddWithValue("@IDebook", IDebook)
             Cmd.ExecuteNonQuery()
-            If Connection.State = ConnectionState.Open Then Connection.Close()
 
-            ' Shell with Wait False returns at once, and the connection is already closed by this
-            ' point.
+            ' Shell with Wait False returns at once.
             Shell("FoxitReader.exe """ & NamePDF & """ -NoRegister -tb 0 -sb 1 -np 0 -pwd PDF_PASSWORD_PLACEHOLDER", AppWinStyle.MinimizedFocus, False)
         Catch
             ThongBao(Err.Description)
         End Try
-        ' Outside the Try so the cursor is reset after errors too.
+        ' Outside the Try so the connection is closed and the cursor reset after errors too.
+        If Connection.State = ConnectionState.Open Then Connection.Close()
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub WB_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WB.DocumentCompleted

@@ -1,8 +1,8 @@
 ' The tests of EbookLib2020's jobs, each through the program's own forms and module.
 Public Class Tests
-    ' J1: every .par line is listed by its name, the default one chosen, six check digits shown.
+    ' J1: every .par line is listed by its name, blank lines passed over, the default one chosen, six check digits shown.
     Public Shared Sub LoginScreenListsDatabases()
-        WritePar(Server & ";Khac;Kho khác;0" & vbCrLf & Server & ";EbookLib;Thư viện số;1")
+        WritePar(Server & ";Khac;Kho khác;0" & vbCrLf & vbCrLf & Server & ";EbookLib;Thư viện số;1" & vbCrLf)
         Dim login = Forms.FrmDangNhap
         login.Show()
         Assert(login.ComCSDL.Items.Count = 2, "databases listed: " & login.ComCSDL.Items.Count)
@@ -141,8 +141,8 @@ Public Class Tests
         Assert(main.ComSapxep.SelectedIndex = 0 AndAlso main.ComTangdan.SelectedIndex = 0 AndAlso PageCovers(AddressOf main.TrinhBay) = "4 6 9 10 11", "default sort")
     End Sub
 
-    ' J9: a keyword link lists, from page 1, the books whose keywords hold it; a completed page with no active
-    ' link leaves the list as it was.
+    ' J9: a keyword link lists, from page 1, the visible books whose keywords hold it (the hidden one has it too);
+    ' a completed page with no active link leaves the list as it was.
     Public Shared Sub KeywordLink()
         LogInAs("docgia", "Sach2020")
         Dim main = Forms.FrmMain
@@ -180,16 +180,16 @@ Public Class Tests
         Assert(main.TxtTrang.Text = "2/3 - 13 tên", "Cancel keeps the list: " & main.TxtTrang.Text)
     End Sub
 
-    ' J10: OK filters from page 1: a title part with accents, an author without them, a source, nothing.
+    ' J10: OK filters from page 1: a title part with accents, one with an apostrophe, an author without them, a source, nothing.
     Public Shared Sub SearchFilters()
         LogInAs("docgia", "Sach2020")
         Dim main = Forms.FrmMain
         Dim sources = ""
         Query("INSERT INTO TaiKhoan (Ten, TaiKhoan, MatMa) VALUES (@p0, @p1, @p1)", "Nhà sách Tư nhân: Sách tặng", "tang")
-        Query("INSERT INTO EBOOK (NhanDe, TacGia, NhaXuatban, NamXuatban, TuKhoa, TomTat, AnHien, IDtaikhoan) SELECT @p0, @p0, @p0, @p1, @p0, @p0, 1, IDtaikhoan FROM TaiKhoan WHERE TaiKhoan=@p2", "Sách tặng", "2022", "tang")
+        Query("INSERT INTO EBOOK (NhanDe, TacGia, NhaXuatban, NamXuatban, TuKhoa, TomTat, AnHien, IDtaikhoan) SELECT @p0, @p0, @p0, @p1, @p0, @p0, 1, IDtaikhoan FROM TaiKhoan WHERE TaiKhoan=@p2", "Sách tặng O'Neil", "2022", "tang")
         Try
             Query("INSERT INTO AnhBia (IDebook, AnhBia) SELECT MAX(IDebook), 0x00 FROM EBOOK")
-            For Each attempt In {("phiêu lưu", "", True, 0, "1/1 - 1 tên"), ("", "ngo tat", False, 0, "1/1 - 1 tên"),
+            For Each attempt In {("phiêu lưu", "", True, 0, "1/1 - 1 tên"), ("O'Neil", "", True, 0, "1/1 - 1 tên"), ("", "ngo tat", False, 0, "1/1 - 1 tên"),
                                  ("", "", True, 1, "1/1 - 1 tên"), ("", "", True, 2, "1/3 - 13 tên"), ("", "", True, 0, "1/3 - 14 tên")}
                 main.BtNext.PerformClick()
                 Search(main, Sub(search)
@@ -203,8 +203,8 @@ Public Class Tests
                 Assert(main.TxtTrang.Text = attempt.Item5, attempt.ToString() & ": " & main.TxtTrang.Text)
             Next
         Finally
-            Query("DELETE FROM AnhBia WHERE IDebook IN (SELECT IDebook FROM EBOOK WHERE NhanDe=@p0)", "Sách tặng")
-            Query("DELETE FROM EBOOK WHERE NhanDe=@p0", "Sách tặng")
+            Query("DELETE FROM AnhBia WHERE IDebook IN (SELECT IDebook FROM EBOOK WHERE NhanDe=@p0)", "Sách tặng O'Neil")
+            Query("DELETE FROM EBOOK WHERE NhanDe=@p0", "Sách tặng O'Neil")
             Query("DELETE FROM TaiKhoan WHERE TaiKhoan=@p0", "tang")
         End Try
         Assert(sources Like "Tất cả các nguồn *>0|Nhà sách Tư nhân *=2|Thư viện Tỉnh *=1", "sources: " & sources)
@@ -223,8 +223,8 @@ Public Class Tests
         Assert(IDebook = "4" AndAlso width = 30 AndAlso Messages.Count = 0, "cover shown: " & width & " " & String.Join("|", Messages))
     End Sub
 
-    ' J12: the "Xem nội dung" link or a cover click writes the PDF once (again when DaSua is set, which it clears),
-    ' logs the reading and opens the file in the reader; a book with no PDF gives a message.
+    ' J12: the "Xem nội dung" link or a cover click writes the PDF once (again when DaSua is set, which it clears once
+    ' the file is written), logs the reading and opens the file in the reader; a book with no PDF gives a message.
     Public Shared Sub ReadBook()
         LogInAs("docgia", "Sach2020")
         Dim pdf = Path.Combine(Application.StartupPath, "PDF_EbookLib", "4.pdf")
@@ -244,6 +244,11 @@ Public Class Tests
         Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
         Assert(File.ReadAllText(pdf) = "cached" AndAlso readings() = before + 2, "cached file kept, reading logged")
         Query("UPDATE NoiDung SET DaSua=1 WHERE IDebook=@p0", 4)
+        Messages.Clear()
+        Using reader = File.Open(pdf, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
+        End Using
+        Assert(Messages.Count = 1 AndAlso Not IsDBNull(Query("SELECT DaSua FROM NoiDung WHERE IDebook=@p0", 4).Rows(0)(0)), "a file still open in the reader keeps DaSua set")
         Raise(view.PicBiaSach, "OnClick", EventArgs.Empty)
         Assert(File.ReadAllBytes(pdf).SequenceEqual(stored) AndAlso IsDBNull(Query("SELECT DaSua FROM NoiDung WHERE IDebook=@p0", 4).Rows(0)(0)), "changed PDF rewritten, DaSua cleared")
         Messages.Clear()
