@@ -37,11 +37,11 @@ Module ModMain
     End Function
 
     'Tao Delay trong Form
-    Public Sub Delay(ByVal Delay_ As Integer)
-        Dim Ketqua As Integer = System.Environment.TickCount
+    Public Sub Delay(ByVal Milliseconds As Integer)
+        Dim BatDau As Integer = System.Environment.TickCount
         ' Busy-waits while pumping messages, so clicks and other events run during the wait.
         ' Delay(0) still makes at least one pass.
-        Do While (System.Environment.TickCount - Ketqua <= Delay_)
+        Do While (System.Environment.TickCount - BatDau <= Milliseconds)
             My.Application.DoEvents()
         Loop
     End Sub
@@ -79,9 +79,9 @@ Module ModMain
         Dim Sh As Object
         Dim Link As Object
         Sh = CreateObject("WScript.Shell")
-        Dim startup As String = Sh.SpecialFolders("Desktop")
-        If My.Computer.FileSystem.FileExists(startup & "\" & LinkFilename) Then Exit Sub
-        Link = Sh.CreateShortcut(startup & "\" & LinkFilename)
+        Dim desktop As String = Sh.SpecialFolders("Desktop")
+        If My.Computer.FileSystem.FileExists(desktop & "\" & LinkFilename) Then Exit Sub
+        Link = Sh.CreateShortcut(desktop & "\" & LinkFilename)
         Link.TargetPath = Application.ExecutablePath
         Link.WorkingDirectory = Application.StartupPath
         Link.Description = LinkMess
@@ -106,9 +106,9 @@ Module ModMain
                     ' đ and Đ have no decomposition, so they are mapped by hand: "Đường" becomes
                     ' "Duong".
                     Select Case tmpString(Index)
-                        Case CType(ChrW(273), Char) 'đ 
+                        Case ChrW(273) 'đ 
                             TMP = "d"
-                        Case CType(ChrW(272), Char) 'Đ 
+                        Case ChrW(272) 'Đ 
                             TMP = "D"
                         Case Else
                             TMP = tmpString(Index)
