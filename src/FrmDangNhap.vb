@@ -3,15 +3,15 @@ Imports System.Data.SqlClient
 Public Class FrmDangNhap
     Private Sub FrmDangNhap_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            Dim ddb As String = Application.ExecutablePath
-            ddb = ddb.Substring(0, ddb.Length - 3) & "par"
-            Dim An() As String = My.Computer.FileSystem.ReadAllText(ddb).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
-            For i As Integer = 0 To An.Length - 1
-                Dim aa() As String = Split(An(i), ";")
-                ComCSDL.Items.Add(aa(2).Trim & Space(100) & aa(0).Trim & Space(100) & aa(1).Trim)
-                If aa(3).Trim = "1" Then ComCSDL.Text =
-                    aa(2).Trim & Space(100) & aa(0).Trim & Space(100) & aa(1).Trim
-                LabCSDL.Text = aa(2).Trim & Space(5)
+            Dim ParFile As String = Application.ExecutablePath
+            ParFile = ParFile.Substring(0, ParFile.Length - 3) & "par"
+            Dim DongPar() As String = My.Computer.FileSystem.ReadAllText(ParFile).Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            For i As Integer = 0 To DongPar.Length - 1
+                Dim Truong() As String = Split(DongPar(i), ";")
+                ComCSDL.Items.Add(Truong(2).Trim & Space(100) & Truong(0).Trim & Space(100) & Truong(1).Trim)
+                If Truong(3).Trim = "1" Then ComCSDL.Text =
+                    Truong(2).Trim & Space(100) & Truong(0).Trim & Space(100) & Truong(1).Trim
+                LabCSDL.Text = Truong(2).Trim & Space(5)
                 If ComCSDL.Width < LabCSDL.Width Then ComCSDL.Width = LabCSDL.Width
             Next
             PanelCSDL.Width = ComCSDL.Width + 2
@@ -49,9 +49,9 @@ Public Class FrmDangNhap
     Private Sub BtOk_Click(sender As Object, e As EventArgs) Handles BtOk.Click
         CreateShortcut("EbookLib.lnk", "EbookLib " & ChrW(169) & "QVD.30042021")
         Try
-            Dim aa() As String = Split(ComCSDL.Text, Space(100))
-            TenPhanmem = aa(0) : JPG_PDF = aa(2)
-            Connection = New SqlClient.SqlConnection("SERVER=" & aa(1) & "; DATABASE=" & aa(2) & "; UID=MyLib; PWD=<password>")
+            Dim Truong() As String = Split(ComCSDL.Text, Space(100))
+            TenPhanmem = Truong(0) : JPG_PDF = Truong(2)
+            Connection = New SqlClient.SqlConnection("SERVER=" & Truong(1) & "; DATABASE=" & Truong(2) & "; UID=MyLib; PWD=<password>")
             Dim Taikhoan As String = TxtUsername.Text.Trim
             Dim MatMa As String = TxtPassword.Text.Trim
             If Taikhoan = "" Or MatMa = "" Then
@@ -67,11 +67,11 @@ Public Class FrmDangNhap
                                         "MatMa = @MatMa COLLATE Latin1_General_BIN2", Connection)
             Adap.SelectCommand.Parameters.AddWithValue("@TaiKhoan", Taikhoan)
             Adap.SelectCommand.Parameters.AddWithValue("@MatMa", MatMa)
-            Dim Gh1 As New Data.DataTable
-            Adap.Fill(Gh1)
-            If Gh1.Rows.Count = 1 Then
+            Dim DTable As New Data.DataTable
+            Adap.Fill(DTable)
+            If DTable.Rows.Count = 1 Then
                 If TxtThongSo.Text = LabThongSo.Text Then
-                    IDtaikhoan = CInt(Gh1.Rows(0)(0))
+                    IDtaikhoan = CInt(DTable.Rows(0)(0))
                     Hide()
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\PDF_" & JPG_PDF)
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\JPG_" & JPG_PDF)
