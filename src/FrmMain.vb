@@ -14,16 +14,14 @@ Public Class FrmMain
         FrmMain_ResizeEnd(sender, e)
     End Sub
     Private Sub FrmMain_ResizeEnd(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
-        Dim A As Byte
-        A = CByte((WB.Height - 2) Mod 120)
-        Me.Height = Me.Height - A
+        Me.Height = Me.Height - (WB.Height - 2) Mod 120
         TrinhBay()
     End Sub
     Sub TrinhBay()
         Me.Cursor = Cursors.WaitCursor
         Try
             Delay(200)
-            Dim BangSSHH As Integer, Data_Adapter As SqlClient.SqlDataAdapter, SQL, TRANG As String
+            Dim DENDONG As Integer, Data_Adapter As SqlClient.SqlDataAdapter, SQL, TRANG As String
             SQL = "SELECT IDebook FROM EBOOK " & TimKiem & SapXep & TangDan
             Data_Adapter = New SqlClient.SqlDataAdapter(SQL, Connection)
             '**********************************************************
@@ -34,21 +32,21 @@ Public Class FrmMain
                 '*******************************************************************************************************************
                 '******************************************************************************************************************
                 TRANG = "<style>A.service { COLOR:MAROON; TEXT-DECORATION: none }A.service:visited { COLOR:MAROON; TEXT-DECORATION: none }A.service:hover { COLOR:MAROON; TEXT-DECORATION: underline }</style><body topmargin='0' leftmargin='0' rightmargin='0' bottommargin='0'><table border='0' cellpadding='1' cellspacing='0' style='border-collapse: collapse' width='100%' bordercolor='#C0C0C0'>"
-                Dim SODONG As Integer = CInt(WB.Height - 2) \ 120
+                Dim SODONG As Integer = (WB.Height - 2) \ 120
                 TongTrang = (Table.Rows.Count \ SODONG) + CInt(IIf(Table.Rows.Count Mod SODONG > 0, 1, 0))
                 If TrangHientai > TongTrang Then TrangHientai = TongTrang
-                Dim DEN As Integer
-                DEN = (TrangHientai - 1) * SODONG
-                BangSSHH = DEN + CInt(IIf(TrangHientai = TongTrang And Table.Rows.Count Mod SODONG > 0, Table.Rows.Count Mod SODONG, SODONG))
-                For J As Integer = DEN To BangSSHH - 1
+                Dim TUDONG As Integer
+                TUDONG = (TrangHientai - 1) * SODONG
+                DENDONG = TUDONG + CInt(IIf(TrangHientai = TongTrang And Table.Rows.Count Mod SODONG > 0, Table.Rows.Count Mod SODONG, SODONG))
+                For J As Integer = TUDONG To DENDONG - 1
                     '*******************************************************************************************************************
                     IDebook = Table.Rows(J)(0).ToString
                     '***************************************
-                    Dim SQLj, TienTO, tmp_JPG, SQLh, SoNX As String
+                    Dim SQLj, MAUNEN, TIEUDE, SQLh, SoNX As String
                     Dim Data_Adapterj, Data_Adapterh As SqlClient.SqlDataAdapter
                     Dim Tablej, Tableh As DataTable
-                    Dim AAA() As String
-                    TienTO = "#DFFFFF" : If J Mod 2 = 0 Then TienTO = "WHITE"
+                    Dim NGUON() As String
+                    MAUNEN = "#DFFFFF" : If J Mod 2 = 0 Then MAUNEN = "WHITE"
                     SQLh = "SELECT * FROM NhatkyXem WHERE IDebook=" & IDebook
                     Data_Adapterh = New SqlClient.SqlDataAdapter(SQLh, Connection)
                     Tableh = New DataTable : Data_Adapterh.Fill(Tableh)
@@ -63,29 +61,29 @@ Public Class FrmMain
                     Data_Adapterh = New SqlClient.SqlDataAdapter(SQLh, Connection)
                     Tableh = New DataTable : Data_Adapterh.Fill(Tableh)
                     '********************************************************************
-                    My.Computer.FileSystem.WriteAllBytes(Application.StartupPath & "\JPG_" & JPG_PDF & "\" & IDebook & ".jpg", CType(Tableh.Rows(0)(1), Byte()), False)
+                    My.Computer.FileSystem.WriteAllBytes(Application.StartupPath & "\JPG_" & JPG_PDF & "\" & IDebook & ".jpg", Tableh.Rows(0)(1), False)
                     '*****************************************************
                     SQLj = "SELECT * FROM EBOOK INNER JOIN TaiKhoan ON EBOOK.IDtaikhoan = TaiKhoan.IDtaikhoan WHERE IDebook=" & IDebook
                     Data_Adapterj = New SqlClient.SqlDataAdapter(SQLj, Connection)
                     Tablej = New DataTable : Data_Adapterj.Fill(Tablej)
                     '*****************************************************
                     Dim DONG As Integer = J + 1
-                    tmp_JPG = DONG.ToString & "/. " & MaHoaHtml(Tablej.Rows(0)(1)) & " / " & MaHoaHtml(Tablej.Rows(0)(2)) & ". - " & MaHoaHtml(Tablej.Rows(0)(3)) & ", " & MaHoaHtml(Tablej.Rows(0)(4))
+                    TIEUDE = DONG.ToString & "/. " & MaHoaHtml(Tablej.Rows(0)(1)) & " / " & MaHoaHtml(Tablej.Rows(0)(2)) & ". - " & MaHoaHtml(Tablej.Rows(0)(3)) & ", " & MaHoaHtml(Tablej.Rows(0)(4))
                     Dim TOMTAT As String = "<br/>▪ <b><u>Tóm tắt</u>:</b> " & MaHoaHtml(Tablej.Rows(0)(6))
                     '*****************************************************'*****************************************************
                     '*****************************************************'*****************************************************
-                    Dim TUKHOA As String = StrChamPhay(CStr(Tablej.Rows(0)(5))), BBB() As String = Split(TUKHOA, ";")
-                    TUKHOA = "" : For N As Byte = 0 To CByte(BBB.Length - 1)
-                        TUKHOA = TUKHOA & "<a title='Nhóm dữ liệu theo từ khóa " & MaHoaHtml(BBB(N).Trim.ToUpper) & "' class='service' href='#TUK" & MaHoaHtml(BBB(N).Trim) & "'>" & MaHoaHtml(BBB(N).Trim.ToUpper) & "</a>; "
+                    Dim TUKHOA As String = StrChamPhay(CStr(Tablej.Rows(0)(5))), DSTUKHOA() As String = Split(TUKHOA, ";")
+                    TUKHOA = "" : For N As Integer = 0 To DSTUKHOA.Length - 1
+                        TUKHOA = TUKHOA & "<a title='Nhóm dữ liệu theo từ khóa " & MaHoaHtml(DSTUKHOA(N).Trim.ToUpper) & "' class='service' href='#TUK" & MaHoaHtml(DSTUKHOA(N).Trim) & "'>" & MaHoaHtml(DSTUKHOA(N).Trim.ToUpper) & "</a>; "
                     Next
                     TUKHOA = "<br/>▪ <b><u>Từ khóa</u>:</b> " & Mid(TUKHOA, 1, TUKHOA.Length - 2)
                     '********************************************************************************************************************
-                    AAA = Split(Tablej.Rows(0)(10), ":")
+                    NGUON = Split(Tablej.Rows(0)(10), ":")
                     '********************************************************************************************************************
                     TRANG = TRANG & "<tr>" _
-                    & "<td title='" & MaHoaHtml(UCase(AAA(0))) & "' align='center' height='120' width='90' bgcolor='" & TienTO & "'><a href='#XEM" & Tablej.Rows(0)(0) & "'><img border='0' src='" & Application.StartupPath & "\JPG_" & JPG_PDF & "\" & IDebook & ".jpg' height='100' width='75'></a></td>" _
-                    & "<td width='*' height='120' bgcolor='" & TienTO & "'>" _
-                    & "<font style='font-size: 12pt' face='Tahoma'><i><a title='" & MaHoaHtml(UCase(AAA(0))) & "' class='service' href='#XEM" & Tablej.Rows(0)(0) & "'>" & tmp_JPG & "</i></a></font>" _
+                    & "<td title='" & MaHoaHtml(UCase(NGUON(0))) & "' align='center' height='120' width='90' bgcolor='" & MAUNEN & "'><a href='#XEM" & Tablej.Rows(0)(0) & "'><img border='0' src='" & Application.StartupPath & "\JPG_" & JPG_PDF & "\" & IDebook & ".jpg' height='100' width='75'></a></td>" _
+                    & "<td width='*' height='120' bgcolor='" & MAUNEN & "'>" _
+                    & "<font style='font-size: 12pt' face='Tahoma'><i><a title='" & MaHoaHtml(UCase(NGUON(0))) & "' class='service' href='#XEM" & Tablej.Rows(0)(0) & "'>" & TIEUDE & "</i></a></font>" _
                     & "<font color='NAVY' style='font-size: 10pt' face='Tahoma'>" & TOMTAT & TUKHOA & "</font>" _
                     & "<font color='GREEN' style='font-size: 7pt' face='Tahoma'>" & SoNX & "</font>" _
                     & "</td><td width='3'></td>"
