@@ -83,10 +83,10 @@ Public Class FrmSearch
 
     Private Sub DuyetTuKhoa()
         On Error Resume Next
-        Dim Daadp As New SqlDataAdapter("SELECT DISTINCT TOP 20 TuKhoa FROM EBOOK WHERE AnHien=1 AND TuKhoa LIKE @TuKhoa + '%'", Connection)
-        Daadp.SelectCommand.Parameters.AddWithValue("@TuKhoa", StrTrim(ComTuKhoa.Text))
+        Dim dpa As New SqlDataAdapter("SELECT DISTINCT TOP 20 TuKhoa FROM EBOOK WHERE AnHien=1 AND TuKhoa LIKE @TuKhoa + '%'", Connection)
+        dpa.SelectCommand.Parameters.AddWithValue("@TuKhoa", StrTrim(ComTuKhoa.Text))
         Dim dt As New DataTable
-        Daadp.Fill(dt)
+        dpa.Fill(dt)
         ComTuKhoa.Items.Clear()
         Dim strchuoi, tk() As String
         For i As Integer = 0 To dt.Rows.Count - 1
@@ -116,49 +116,49 @@ Public Class FrmSearch
     End Sub
 
     Private Sub BtOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtOk.Click
-        Dim ten As String
+        Dim Nguon As String
         Dim tam() As String
-        Dim collumLate As String
+        Dim Collation As String
         Dim NhanDe As String = StrTrim(ComNhande.Text)
         Dim TacGia As String = StrTrim(ComTacgia.Text)
         Dim NhaXuatban As String = StrTrim(ComNhaXuatban.Text)
         Dim NamXuatban As String = StrTrim(ComNamXuatban.Text)
         Dim TuKhoa As String = StrTrim(ComTuKhoa.Text)
-        Dim folder() As String
-        collumLate = ""
+        Dim DieuKien() As String
+        Collation = ""
         If CheckViet.Checked = False Then
             NhanDe = RemoveUnicode(ComNhande.Text)
             TacGia = RemoveUnicode(ComTacgia.Text)
             NhaXuatban = RemoveUnicode(ComNhaXuatban.Text)
             NamXuatban = RemoveUnicode(ComNamXuatban.Text)
             TuKhoa = RemoveUnicode(ComTuKhoa.Text)
-            collumLate = " COLLATE SQL_Latin1_General_CP1_CI_AI"
+            Collation = " COLLATE SQL_Latin1_General_CP1_CI_AI"
         End If
         TimKiem = " AND AnHien=1 "
         TrangHientai = 1
         If NhanDe <> "" Then
-            TimKiem += " AND NhanDe LIKE N'%" + NhanDe.Replace("'", "''") + "%'" + collumLate
+            TimKiem += " AND NhanDe LIKE N'%" + NhanDe.Replace("'", "''") + "%'" + Collation
         End If
         If TacGia <> "" Then
-            TimKiem += " AND TacGia LIKE N'%" + TacGia.Replace("'", "''") + "%'" + collumLate
+            TimKiem += " AND TacGia LIKE N'%" + TacGia.Replace("'", "''") + "%'" + Collation
         End If
         If NhaXuatban <> "" Then
-            TimKiem += " AND NhaXuatban LIKE N'%" + NhaXuatban.Replace("'", "''") + "%'" + collumLate
+            TimKiem += " AND NhaXuatban LIKE N'%" + NhaXuatban.Replace("'", "''") + "%'" + Collation
         End If
         If NamXuatban <> "" Then
             TimKiem += " AND NamXuatban LIKE '" + NamXuatban.Replace("'", "''") + "'"
         End If
         If TuKhoa <> "" Then
-            TimKiem += " AND TuKhoa LIKE N'%" + TuKhoa.Replace("'", "''") + "%'" + collumLate
+            TimKiem += " AND TuKhoa LIKE N'%" + TuKhoa.Replace("'", "''") + "%'" + Collation
         End If
         tam = Split(ComTenTV.Text, Space(200))
-        folder = Split(tam(1), "+")
-        ten = ""
-        For i As Integer = 0 To folder.Length - 1
-            ten += "IDtaikhoan" + folder(i) + " OR "
+        DieuKien = Split(tam(1), "+")
+        Nguon = ""
+        For i As Integer = 0 To DieuKien.Length - 1
+            Nguon += "IDtaikhoan" + DieuKien(i) + " OR "
         Next
-        ten = "(" + ten.Substring(0, ten.Length - 4) + ")"
-        TimKiem = " WHERE " + ten + TimKiem
+        Nguon = "(" + Nguon.Substring(0, Nguon.Length - 4) + ")"
+        TimKiem = " WHERE " + Nguon + TimKiem
         FrmMain.TrinhBay()
         Close()
     End Sub
