@@ -11,11 +11,11 @@ Public Class FrmView
 
             ' Pumps messages for about 200 ms so the form can paint before the blocking queries.
             Delay(200)
-            Const NoImage As String = "<style>A.service { COLOR:RED; TEXT-DECORATION: none }A.service:visited { COLOR:RED; TEXT-DECORATION: none }A.service:hover { COLOR:Blue; TEXT-DECORATION: underline }</style><body margin='10' bgcolor='#F0F0F0'><font color='#000080' style='font-size: 11pt' face='Tahoma'>"
-            Dim CustomerPic As Byte()
+            Const PageHead As String = "<style>A.service { COLOR:RED; TEXT-DECORATION: none }A.service:visited { COLOR:RED; TEXT-DECORATION: none }A.service:hover { COLOR:Blue; TEXT-DECORATION: underline }</style><body margin='10' bgcolor='#F0F0F0'><font color='#000080' style='font-size: 11pt' face='Tahoma'>"
+            Dim CoverPic As Byte()
             Dim MP As MemoryStream
             Dim DAdapter As SqlDataAdapter
-            Dim Str As String = NoImage
+            Dim Str As String = PageHead
 
             'TRINH BAY NOI DUNG
             DAdapter = New SqlDataAdapter("SELECT * FROM EBOOK INNER JOIN TaiKhoan ON EBOOK.IDtaikhoan = TaiKhoan.IDtaikhoan WHERE IDebook=@IDebook", Connection)
@@ -23,12 +23,12 @@ Public Class FrmView
             Dim DTable As New DataTable()
             DAdapter.Fill(DTable)
 
-            Dim Str_Chapter() As String
+            Dim Str_Source() As String
             ' Only the text before the first colon of column 10 becomes the heading; with no colon
             ' the whole value is used.
-            Str_Chapter = Split(DTable.Rows(0).Item(10), ":") 'Chuong, Muc: 1.2.3. Tua de, Noi dung
+            Str_Source = Split(DTable.Rows(0).Item(10), ":")
 
-            Str = Str & "<font color='MAROON' style='font-size: 13pt'><i>" & DTable.Rows(0).Item(1) & " / " & DTable.Rows(0).Item(2) & ". - " & DTable.Rows(0).Item(3) & ", " & DTable.Rows(0).Item(4) & "</i></font>" & "<p style='margin-top: 10px; margin-bottom: 0px; ' /><b><u>Tóm tắt</u>:</b> " & DTable.Rows(0).Item(6) & "<p style='margin-top: 10px; margin-bottom: 20px; ' /><font color='GREEN' face='Times new roman' style='font-size: 16pt'><center><b>- " & Str_Chapter(0).ToString.ToUpper & " -</b></center></font>"
+            Str = Str & "<font color='MAROON' style='font-size: 13pt'><i>" & DTable.Rows(0).Item(1) & " / " & DTable.Rows(0).Item(2) & ". - " & DTable.Rows(0).Item(3) & ", " & DTable.Rows(0).Item(4) & "</i></font>" & "<p style='margin-top: 10px; margin-bottom: 0px; ' /><b><u>Tóm tắt</u>:</b> " & DTable.Rows(0).Item(6) & "<p style='margin-top: 10px; margin-bottom: 20px; ' /><font color='GREEN' face='Times new roman' style='font-size: 16pt'><center><b>- " & Str_Source(0).ToString.ToUpper & " -</b></center></font>"
             ' The '#XEM' anchor is what WB_DocumentCompleted looks for to open the book.
             Str = Str & "<p style='margin-top: 15px; margin-bottom: 0px; '><b><a title='Nháy vào để xem nội dung ↓' class='service' href='#XEM'>Xem nội dung</a></b><p/>"
             WB.DocumentText = Str & "</font></body>"
@@ -40,10 +40,10 @@ Public Class FrmView
             DTable = New DataTable()
             DAdapter.Fill(DTable)
 
-            CustomerPic = DTable.Rows(0).Item(1)
+            CoverPic = DTable.Rows(0).Item(1)
             ' The stream is left open because an Image made by FromStream needs its stream for as
             ' long as the image lives.
-            MP = New MemoryStream(CustomerPic)
+            MP = New MemoryStream(CoverPic)
             PicBiaSach.Image = Image.FromStream(MP)
 
         Catch
@@ -51,7 +51,7 @@ Public Class FrmView
 
         End Try
     End Sub
-    Private Sub WritePDF(ByVal NamePDF_ As String)
+    Private Sub WritePDF(ByVal NamePDF As String)
         Dim DAdapter As New SqlDataAdapter("SELECT NoiDung FROM NoiDung WHERE IDebook=@IDebook", Connection)
         DAdapter.SelectCommand.Parameters.AddWithValue("@IDebook", IDebook)
         Dim DTable As New DataTable()
@@ -59,7 +59,7 @@ Public Class FrmView
         DAdapter.SelectCommand.CommandTimeout = 120
         DAdapter.Fill(DTable)
         ' Overwrites any existing file, and throws to the caller if no NoiDung row exists.
-        My.Computer.FileSystem.WriteAllBytes(NamePDF_, DTable.Rows(0).Item(0), False)
+        My.Computer.FileSystem.WriteAllBytes(NamePDF, DTable.Rows(0).Item(0), False)
     End Sub
     Private Sub View()
         'Kiem tra neu file de thi tu chiu
@@ -69,23 +69,23 @@ Public Class FrmView
             Dim Cmd As SqlCommand
             ' With JPG_PDF "A" and IDebook "15" the cache file is StartupPath\PDF_A\15.pdf.
             Dim NamePDF As String = Application.StartupPath & "\PDF_" & JPG_PDF & "\" & IDebook & ".pdf"
-            Dim DAdapterRoot As SqlDataAdapter
-            Dim DTableRoot As DataTable
+            Dim DAdapterDaSua As SqlDataAdapter
+            Dim DTableDaSua As DataTable
             If My.Computer.FileSystem.FileExists(NamePDF) = False Then
                 WritePDF(NamePDF)
             Else
-                DAdapterRoot = New SqlDataAdapter("SELECT DaSua FROM NoiDung WHERE IDebook=@IDebook", Connection)
-                DAdapterRoot.SelectCommand.Parameters.AddWithValue("@IDebook", IDebook)
-                DTableRoot = New DataTable()
-                DAdapterRoot.Fill(DTableRoot)
+                DAdapterDaSua = New SqlDataAdapter("SELECT DaSua FROM NoiDung WHERE IDebook=@IDebook", Connection)
+                DAdapterDaSua.SelectCommand.Parameters.AddWithValue("@IDebook", IDebook)
+                DTableDaSua = New DataTable()
+                DAdapterDaSua.Fill(DTableDaSua)
                 ' A non-null DaSua marks the stored PDF as changed. The cached file is rewritten first,
                 ' and DaSua is cleared only once that has worked.
-                If IsDBNull(DTableRoot.Rows(0).Item(0)) = False Then
+                If IsDBNull(DTableDaSua.Rows(0).Item(0)) = False Then
                     WritePDF(NamePDF)
                     If Connection.State = ConnectionState.Closed Then Connection.Open()
-                    Dim commandRoot As New SqlClient.SqlCommand(("UPDATE NoiDung SET DaSua=Null WHERE IDebook=@IDebook"), Connection)
-                    commandRoot.Parameters.AddWithValue("@IDebook", IDebook)
-                    commandRoot.ExecuteNonQuery()
+                    Dim CmdDaSua As New SqlCommand("UPDATE NoiDung SET DaSua=Null WHERE IDebook=@IDebook", Connection)
+                    CmdDaSua.Parameters.AddWithValue("@IDebook", IDebook)
+                    CmdDaSua.ExecuteNonQuery()
                 End If
             End If
             'Ghi vao nhat ky xem
